@@ -16,7 +16,7 @@ Public Class WarningSaveBox
         Form1.Close()
     End Sub
 
-    Private Sub CancelButton_Click() Handles Cancel_Button.Click
+    Private Sub Cancel_Button_Click() Handles Cancel_Button.Click
         Close()
     End Sub
 End Class
