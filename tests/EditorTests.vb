@@ -48,13 +48,11 @@ Public Class EditorTests
 
     <Fact>
     Public Sub SaveWritesTheTableBackOverTheOpenFile()
-        WriteIniFiles()
         Dim Bytes = Table()
         For i = 12 To 17
             Bytes(2 * 20 + i) = &HFF
         Next
-        File.WriteAllBytes("setidtbl.bin", Bytes)
-        Dim Main = Start()
+        Dim Main = StartWith(Bytes)
         Main.SaveToolStripMenuItem1.PerformClick()
         Assert.Equal(Bytes, File.ReadAllBytes("setidtbl.bin")) ' nothing is open yet
         Answering(Sub() Main.OpenToolStripMenuItem1.PerformClick())
@@ -85,10 +83,8 @@ Public Class EditorTests
 
     <Fact>
     Public Sub CtrlKeysOpenSaveAsAndSave()
-        WriteIniFiles()
         Dim Bytes = Table()
-        File.WriteAllBytes("setidtbl.bin", Bytes)
-        Dim Main = Start()
+        Dim Main = StartWith(Bytes)
         Dim Press = Sub(Key As Keys) GetType(Form1).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, {New KeyEventArgs(Keys.Control Or Key)})
         Answering(Sub() Press(Keys.O))
         Assert.Equal(512, Main.ObjectNameComboBox.Items.Count)

@@ -67,11 +67,16 @@ Public MustInherit Class FormTest
         Return Bytes
     End Function
 
-    ''' <summary>Writes the ini files and Bytes as setidtbl.bin, starts and opens it by the menu.</summary>
-    Protected Function OpenTable(Bytes As Byte()) As Form1
+    ''' <summary>Writes the ini files and Bytes as setidtbl.bin, then starts.</summary>
+    Protected Function StartWith(Bytes As Byte()) As Form1
         WriteIniFiles()
         File.WriteAllBytes("setidtbl.bin", Bytes)
-        Dim Main = Start()
+        Return Start()
+    End Function
+
+    ''' <summary>Starts with Bytes as setidtbl.bin and opens it by the menu.</summary>
+    Protected Function OpenTable(Bytes As Byte()) As Form1
+        Dim Main = StartWith(Bytes)
         Answering(Sub() Main.OpenToolStripMenuItem1.PerformClick())
         Return Main
     End Function
