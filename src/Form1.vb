@@ -65,11 +65,12 @@ Public Class Form1
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
             Try
                 Dim SetIdTblBinFile As New BinaryReader(New FileStream(OpenFileDialog1.FileName, FileMode.Open))
-                CurrentlyOpenFile = OpenFileDialog1.FileName
                 ' 512 entries × 20 bytes = 10240; with a shorter file an index runs past the array
                 ' and ends in the Catch below.
                 Dim BinFileBytes() As Byte = SetIdTblBinFile.ReadBytes(10240) 'Reading the setidtbl.bin file and storing it in an 1D byte array
-                TableStream.Clear()
+                SetIdTblBinFile.Close()
+                ' Filled apart, so a failed load leaves the open table and file as they were.
+                Dim NewTableStream As New List(Of SetIdTableEntry)
                 For i = 0 To 511
                     Dim TempEntry As New SetIdTableEntry
 
@@ -127,13 +128,14 @@ Public Class Form1
                         End If
                     Next
 
-                    TableStream.Add(TempEntry)
+                    NewTableStream.Add(TempEntry)
                 Next
+                TableStream = NewTableStream
+                CurrentlyOpenFile = OpenFileDialog1.FileName
                 ObjectNameComboBox.Items.Clear()
                 For i = 0 To TableStream.Count - 1 'Adds all the Object Names to the ObjectNameComboBox Items
                     ObjectNameComboBox.Items.Add(TableStream(i).ObjectName)
                 Next
-                SetIdTblBinFile.Close()
             Catch
                 MessageBox.Show("Error loading file")
             End Try

@@ -4,6 +4,8 @@ Public Class EditorTests
     <Fact>
     Public Sub OpenNamesEachEntryFromTheObjectList()
         Dim Main = OpenTable(Table())
+        Main.ObjectNameComboBox.SelectedIndex = 1
+        Answering(Sub() Main.OpenToolStripMenuItem1.PerformClick()) ' again, with an object chosen
         Assert.Empty(Messages)
         Assert.Equal(512, Main.ObjectNameComboBox.Items.Count)
         Assert.Equal("[01] [2A] Ring", Main.ObjectNameComboBox.Items(1))
@@ -12,10 +14,19 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub OpenOfAShortFileShowsAnError()
+    Public Sub OpenOfAShortFileShowsAnErrorAndKeepsWhatWasOpen()
         Dim Main = OpenTable(Table(10220))
         Assert.Equal({"Error loading file"}, Messages)
         Assert.Empty(Main.ObjectNameComboBox.Items)
+        File.WriteAllBytes("setidtbl.bin", Table()) ' the failed Open closed it
+        Answering(Sub() Main.OpenToolStripMenuItem1.PerformClick())
+        Main.ObjectNameComboBox.SelectedIndex = 1
+        Main.CheckedListBox1.SetItemChecked(0, True)
+        File.WriteAllBytes("short.bin", Table(10220))
+        Answering(Sub() Main.OpenToolStripMenuItem1.PerformClick(), "short.bin")
+        Assert.Equal(2, Messages.Count)
+        Main.SaveToolStripMenuItem1.PerformClick()
+        Assert.Equal(1, File.ReadAllBytes("setidtbl.bin")(1 * 20 + 3))
     End Sub
 
     <Fact>
