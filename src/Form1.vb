@@ -132,6 +132,7 @@ Public Class Form1
                 Next
                 TableStream = NewTableStream
                 CurrentlyOpenFile = OpenFileDialog1.FileName
+                CurrSelObjIndex = -1 ' no object chosen in the new list
                 ObjectNameComboBox.Items.Clear()
                 For i = 0 To TableStream.Count - 1 'Adds all the Object Names to the ObjectNameComboBox Items
                     ObjectNameComboBox.Items.Add(TableStream(i).ObjectName)
@@ -144,6 +145,7 @@ Public Class Form1
 
     Private Sub ObjectNameComboBox_SelectedIndexChanged() Handles ObjectNameComboBox.SelectedIndexChanged
         CurrSelObjIndex = ObjectNameComboBox.SelectedIndex
+        If CurrSelObjIndex = -1 Then Exit Sub ' nothing chosen, as when the list is cleared
         BugFixFlag = False
         For i = 0 To 11 'Updates the UI Control
             For c = 0 To 7

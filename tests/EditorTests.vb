@@ -6,6 +6,8 @@ Public Class EditorTests
         Dim Main = OpenTable(Table())
         Main.ObjectNameComboBox.SelectedIndex = 1
         Answering(Sub() Main.OpenToolStripMenuItem1.PerformClick()) ' again, with an object chosen
+        Main.CheckedListBox1.SetItemChecked(0, True)
+        Assert.True(Main.IHaveSaved) ' the new list has no object chosen
         Assert.Empty(Messages)
         Assert.Equal(512, Main.ObjectNameComboBox.Items.Count)
         Assert.Equal("[01] [2A] Ring", Main.ObjectNameComboBox.Items(1))
