@@ -18,7 +18,7 @@ Public Class Form1
     ''' Bit masks for bits 0 to 7; stage item i * 8 + c maps to bit c of Values(i), so item 13 is
     ''' Values(1) bit 5 (mask 32).
     ''' </summary>
-    Dim Sel() As Object = {1, 2, 4, 8, 16, 32, 64, 128}
+    Dim BitMask() As Byte = {1, 2, 4, 8, 16, 32, 64, 128}
     Public TableStream As New List(Of SetIdTableEntry)
     Public CurrSelObjIndex As Integer = -1
     Public CurrentlyOpenFile As String
@@ -149,9 +149,9 @@ Public Class Form1
         BugFixFlag = False
         For i = 0 To 11 'Updates the UI Control
             For c = 0 To 7
-                If (TableStream(CurrSelObjIndex).Values(i) And Sel(c)) = Sel(c) Then
+                If (TableStream(CurrSelObjIndex).Values(i) And BitMask(c)) = BitMask(c) Then
                     CheckedListBox1.SetItemCheckState(i * 8 + c, CheckState.Checked)
-                ElseIf (TableStream(CurrSelObjIndex).Values(i) And Sel(c)) = 0 Then
+                ElseIf (TableStream(CurrSelObjIndex).Values(i) And BitMask(c)) = 0 Then
                     CheckedListBox1.SetItemCheckState(i * 8 + c, CheckState.Unchecked)
                 End If
             Next
@@ -162,10 +162,10 @@ Public Class Form1
     Private Sub CheckedListBox1_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles CheckedListBox1.ItemCheck
         ' Skips edits during the refresh above and before any object is chosen.
         If BugFixFlag And (CurrSelObjIndex <> -1) Then
-            If e.NewValue = CheckState.Checked Then TableStream(CurrSelObjIndex).Values(e.Index \ 8) = TableStream(CurrSelObjIndex).Values(e.Index \ 8) Or Sel(e.Index Mod 8)
+            If e.NewValue = CheckState.Checked Then TableStream(CurrSelObjIndex).Values(e.Index \ 8) = TableStream(CurrSelObjIndex).Values(e.Index \ 8) Or BitMask(e.Index Mod 8)
             ' Xor clears the bit because an uncheck only arrives for a box that is checked, and
             ' the boxes mirror the bits.
-            If e.NewValue = CheckState.Unchecked Then TableStream(CurrSelObjIndex).Values(e.Index \ 8) = TableStream(CurrSelObjIndex).Values(e.Index \ 8) Xor Sel(e.Index Mod 8)
+            If e.NewValue = CheckState.Unchecked Then TableStream(CurrSelObjIndex).Values(e.Index \ 8) = TableStream(CurrSelObjIndex).Values(e.Index \ 8) Xor BitMask(e.Index Mod 8)
             IHaveSaved = False
         End If
     End Sub
