@@ -238,7 +238,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub KeyPressHandler(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.Control Then
             If e.KeyCode.ToString = "O" Then
                 OpenToolStripMenuItem1_Click()
